@@ -82,17 +82,17 @@ Module device_mod
             Next
 
             'Static Angle
-            Form1.StaticAngle.Text = Convert16StrToDec(dataString.Substring(32, 4)) / 10
+            Form1.StaticAngle.Value = Convert16StrToDec(dataString.Substring(32, 4)) / 10
 
             ''Rev limit
-            Form1.RevLimit1.Text = Convert16StrToDec(dataString.Substring(36, 4))
-            Form1.RevLimit2.Text = Convert16StrToDec(dataString.Substring(40, 4))
+            Form1.RevLimit1.Value = Convert16StrToDec(dataString.Substring(36, 4))
+            Form1.RevLimit2.Value = Convert16StrToDec(dataString.Substring(40, 4))
 
             'Delay comp
-            Form1.DelayComp.Text = ConvertStrToDec(dataString.Substring(44, 2))
+            Form1.DelayComp.Value = ConvertStrToDec(dataString.Substring(44, 2))
 
             'Ignition Map
-            Form1.IgnitionMap.Text = ConvertStrToDec(dataString.Substring(46, 2))
+            Form1.IgnitionMap.Value = ConvertStrToDec(dataString.Substring(46, 2))
 
 
             'Map1 TPS
@@ -107,10 +107,10 @@ Module device_mod
             Next
 
             'NR_IGN_POINTS 1
-            Form1.NrIgnPointsMap1.Text = ConvertStrToDec(dataString.Substring(58, 2))
+            Form1.NrIgnPointsMap1.Value = ConvertStrToDec(dataString.Substring(58, 2))
 
             'NR_IGN_POINTS 2
-            Form1.NrIgnPointsMap2.Text = ConvertStrToDec(dataString.Substring(60, 2))
+            Form1.NrIgnPointsMap2.Value = ConvertStrToDec(dataString.Substring(60, 2))
 
             'Map1 Tps1 Values
             Dim nbox As NumericUpDown
@@ -200,13 +200,13 @@ Module device_mod
             Next
 
             'TPS min
-            Form1.TpsClose.Text = Convert16StrToDec(dataString.Substring(1022, 4))
+            Form1.TpsClose.Value = Convert16StrToDec(dataString.Substring(1022, 4))
 
             'TPS max
-            Form1.TpsOpen.Text = Convert16StrToDec(dataString.Substring(1026, 4))
+            Form1.TpsOpen.Value = Convert16StrToDec(dataString.Substring(1026, 4))
 
             'Advance
-            Form1.Advance.Text = ConvertStrToSignedDec(dataString.Substring(1030, 2)) / 10
+            Form1.Advance.Value = ConvertStrToSignedDec(dataString.Substring(1030, 2)) / 10
 
             'Map Switch Enable
             Form1.MapSwitch.Checked = ConvertStrToDec(dataString.Substring(1032, 2))
@@ -234,31 +234,31 @@ Module device_mod
             Form1.KickbackEnable.Checked = ConvertStrToDec(dataString.Substring(1060, 2))
 
             'LobeLength
-            Form1.LobeLength.Text = Convert16StrToDec(dataString.Substring(1062, 4)) / 10
+            Form1.LobeLength.Value = Convert16StrToDec(dataString.Substring(1062, 4)) / 10
 
             'MinStartingRPM
-            Form1.MinStartingRpm.Text = Convert16StrToDec(dataString.Substring(1066, 4))
+            Form1.MinStartingRpm.Value = Convert16StrToDec(dataString.Substring(1066, 4))
 
             'StartingRetard
-            Form1.StartingRetard.Text = Convert16StrToDec(dataString.Substring(1070, 4))
+            Form1.StartingRetard.Value = Convert16StrToDec(dataString.Substring(1070, 4)) / 10
 
             'NrPJPoints
-            Form1.NrPjPoints.Text = ConvertStrToSignedDec(dataString.Substring(1074, 2))
+            Form1.NrPjPoints.Value = ConvertStrToSignedDec(dataString.Substring(1074, 2))
 
             'Gpo1Invert
             Form1.Gpo1Invert.Checked = ConvertStrToDec(dataString.Substring(1076, 2))
 
             'Gpo1Rpm
-            Form1.Gpo1Rpm.Text = Convert16StrToDec(dataString.Substring(1078, 4))
+            Form1.Gpo1Rpm.Value = Convert16StrToDec(dataString.Substring(1078, 4))
 
             'Gpo1Tps
-            Form1.Gpo1Tps.Text = ConvertStrToSignedDec(dataString.Substring(1082, 2))
+            Form1.Gpo1Tps.Value = ConvertStrToSignedDec(dataString.Substring(1082, 2))
 
             'PulsesPer Rev
-            Form1.PulsesPerRev.Text = ConvertStrToSignedDec(dataString.Substring(1084, 2))
+            Form1.PulsesPerRev.Value = ConvertStrToSignedDec(dataString.Substring(1084, 2))
 
             'KillTime
-            Form1.KillTime.Text = ConvertStrToSignedDec(dataString.Substring(1086, 2))
+            Form1.KillTime.Value = ConvertStrToSignedDec(dataString.Substring(1086, 2))
 
             'InvertPickupPolarity
             Form1.InvertPickupPolarity.Checked = ConvertStrToSignedDec(dataString.Substring(1088, 2))
