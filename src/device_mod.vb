@@ -513,10 +513,13 @@ Module device_mod
     ''' Pads the text with spaces to 16 characters the same way CollectCalibration does. After
     ''' AVR_SetAddress(0) it sends one byte per character through 16 AVR_WriteEeprom calls, so only
     ''' the first 16 characters of a longer text are sent.
+    ''' comErr is checked as in ReadDescriptionFromAvr: a 1 after the address call sends nothing,
+    ''' and a 1 during writing stops the loop.
     ''' </summary>
     Public Sub WriteDescriptionToAvr(ByVal str As String)
         Dim byteval As Byte
         AVR_SetAddress(0)
+        If comErr = 1 Then Return
 
         'Normalize string length
         If str.Length < 16 Then
@@ -534,6 +537,7 @@ Module device_mod
             ' which this method does not catch.
             byteval = Asc(str.Substring(i, 1))
             AVR_WriteEeprom((byteval))
+            If comErr = 1 Then Exit For
         Next
     End Sub
 

@@ -1,6 +1,6 @@
 ' Stand-in for the ignition controller, for machines with none attached: a console program that
 ' answers the controller's serial commands from a 2048-byte EEPROM image file (all FF when the
-' file is missing) and saves the image after each write.
+' file is missing, zeros past the end of a shorter file) and saves the image after each write.
 ' Usage: ControllerStandIn PORT IMAGE [DEVICE_CODE]   (the code is 503 unless given)
 Module StandIn
 
@@ -10,6 +10,7 @@ Module StandIn
         Dim eeprom(2047) As Byte
         If IO.File.Exists(imagePath) Then
             eeprom = IO.File.ReadAllBytes(imagePath)
+            ReDim Preserve eeprom(Math.Max(eeprom.Length, 2048) - 1)
         Else
             For i As Integer = 0 To 2047
                 eeprom(i) = &HFF

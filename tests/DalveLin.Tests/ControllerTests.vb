@@ -210,6 +210,11 @@ Public Class ControllerTests
                     Assert.Equal("Street          ", Text.Encoding.ASCII.GetString(standIn.Image, 0, 16))
                     Assert.Equal("Street          ", Form.LabelDescription.Text)
                     Assert.Equal(original.Skip(16), standIn.Image.Skip(16))
+
+                    standIn.StopAnswering()
+                    Dim watch As Stopwatch = Stopwatch.StartNew()
+                    Messages(Sub() Form.ButtonDescription.PerformClick(), "Touring")
+                    Assert.InRange(watch.ElapsedMilliseconds, 0, 5000)
                 End Sub)
         End Using
     End Sub

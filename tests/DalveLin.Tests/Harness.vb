@@ -106,8 +106,13 @@ Public Class StandIn
         End Get
     End Property
 
+    Public Sub StopAnswering()
+        device.Kill()
+        device.WaitForExit()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
-        If device IsNot Nothing Then device.Kill()
+        If device IsNot Nothing AndAlso Not device.HasExited Then device.Kill()
         socat.Kill()
         socat.WaitForExit()
         IO.Directory.Delete(folder, True)
