@@ -8,9 +8,9 @@ Module device_mod
     ''' <summary>
     ''' Each address is a byte offset into the stored calibration. In the hex string, a byte at
     ''' address A takes characters 2A and 2A+1, so STATIC_ANGLE_ADDR 16 starts at character 32.
-    ''' ShowCalibration and CollectCalibration do not read these constants: they use literal offsets
-    ''' and a fixed append order that match them. Moving a field therefore means changing both
-    ''' methods by hand.
+    ''' ShowCalibration reads only the tables' start addresses from these constants and literal
+    ''' offsets for the rest, and CollectCalibration uses a fixed append order that matches them.
+    ''' Moving a field therefore means changing both methods by hand.
     ''' </summary>
     Public Const STATIC_ANGLE_ADDR As UInt16 = 16
     Public Const REV_LIMIT_1_ADDR As UInt16 = 18 '16bit
@@ -103,7 +103,7 @@ Module device_mod
             Dim numBox As NumericUpDown
             For cnt = 0 To 4
                 numBox = mTps.Tps.Item(cnt + 1)
-                numBox.Value = ConvertStrToDec(dataString.Substring((24 + cnt) * 2, 2))
+                numBox.Value = ConvertStrToDec(dataString.Substring((TPS_POINT_VALUE_ADDR + cnt) * 2, 2))
             Next
 
             'NR_IGN_POINTS 1
@@ -120,7 +120,7 @@ Module device_mod
                 ' Each angle is a 16-bit value in tenths of a degree, with rpm points two bytes
                 ' apart. For column 1, point cnt=3 starts at byte 31+6=37, which is character 74,
                 ' and a stored 125 shows as 12.5.
-                nbox.Value = Convert16StrToDec(dataString.Substring((31 + cnt * 2) * 2, 4)) / 10
+                nbox.Value = Convert16StrToDec(dataString.Substring((IGN_MAP1_ANGLE_ADDR + cnt * 2) * 2, 4)) / 10
             Next
             'Map1 Tps2 Values
             Dim map1Tps2 As ClassDrawIgnMap = Form1.Ign1AngleTps2
@@ -155,7 +155,7 @@ Module device_mod
                 nbox = map2Tps1.Angle.Item(cnt + 1)
                 ' Map 2 repeats map 1's column layout 200 bytes later, starting at address 231,
                 ' which is character 462.
-                nbox.Value = Convert16StrToDec(dataString.Substring((231 + cnt * 2) * 2, 4)) / 10
+                nbox.Value = Convert16StrToDec(dataString.Substring((IGN_MAP2_ANGLE_ADDR + cnt * 2) * 2, 4)) / 10
             Next
             'Map2 Tps2 Values
             Dim map2Tps2 As ClassDrawIgnMap = Form1.Ign2AngleTps2
@@ -188,7 +188,7 @@ Module device_mod
                 nbox = rpmMap1.Rpm.Item(cnt + 1)
                 ' Rpm breakpoints are whole 16-bit values with no scaling; map 1's twenty points
                 ' occupy bytes 431 to 470.
-                nbox.Value = Convert16StrToDec(dataString.Substring((431 + cnt * 2) * 2, 4))
+                nbox.Value = Convert16StrToDec(dataString.Substring((IGN_MAP1_REV_ADDR + cnt * 2) * 2, 4))
             Next
 
             'Map2 Rpm
@@ -196,7 +196,7 @@ Module device_mod
             For cnt = 0 To 19
                 nbox = rpmMap2.Rpm.Item(cnt + 1)
                 ' Map 2's rpm points follow directly, at bytes 471 to 510.
-                nbox.Value = Convert16StrToDec(dataString.Substring((471 + cnt * 2) * 2, 4))
+                nbox.Value = Convert16StrToDec(dataString.Substring((IGN_MAP2_REV_ADDR + cnt * 2) * 2, 4))
             Next
 
             'TPS min
@@ -219,7 +219,7 @@ Module device_mod
             For cnt = 0 To 3
                 nbox = rpmMapPj.Rpm.Item(cnt + 1)
                 ' The four PJ rpm points are 16-bit values at bytes 518 to 525.
-                nbox.Value = Convert16StrToDec(dataString.Substring((518 + cnt * 2) * 2, 4))
+                nbox.Value = Convert16StrToDec(dataString.Substring((PJ_REV_ADDR + cnt * 2) * 2, 4))
             Next
 
             ' Map PJ TPS
@@ -227,7 +227,7 @@ Module device_mod
             For cnt = 0 To 3
                 nbox = map1Pjtps.Tps.Item(cnt + 1)
                 ' The four PJ TPS points are one byte each, at bytes 526 to 529.
-                nbox.Value = ConvertStrToDec(dataString.Substring((526 + cnt) * 2, 2))
+                nbox.Value = ConvertStrToDec(dataString.Substring((PJ_TPS_ADDR + cnt) * 2, 2))
             Next
 
             'KickbackEnable
@@ -490,7 +490,7 @@ Module device_mod
     End Function
 
     ''' <summary>
-    ''' Calls AVR_SetAddress with 0, matching DESCRIPTION_ADDR, then calls AVR_ReadEeprom 16 times
+    ''' Calls AVR_SetAddress with DESCRIPTION_ADDR, then calls AVR_ReadEeprom 16 times
     ''' and turns each byte into a character with Chr. comErr is checked after each call. A 1 after
     ''' the address call returns an empty string, and a 1 during reading stops the loop and returns
     ''' only the characters read before it.
@@ -498,7 +498,7 @@ Module device_mod
     Public Function ReadDescriptionFromAvr() As String
         Dim byteval As Byte
         Dim str As String = ""
-        AVR_SetAddress(0)
+        AVR_SetAddress(DESCRIPTION_ADDR)
         If comErr = 1 Then Return str
         Dim i As Byte
         For i = 0 To 15
@@ -511,14 +511,14 @@ Module device_mod
 
     ''' <summary>
     ''' Pads the text with spaces to 16 characters the same way CollectCalibration does. After
-    ''' AVR_SetAddress(0) it sends one byte per character through 16 AVR_WriteEeprom calls, so only
-    ''' the first 16 characters of a longer text are sent.
+    ''' AVR_SetAddress(DESCRIPTION_ADDR) it sends one byte per character through 16 AVR_WriteEeprom
+    ''' calls, so only the first 16 characters of a longer text are sent.
     ''' comErr is checked as in ReadDescriptionFromAvr: a 1 after the address call sends nothing,
     ''' and a 1 during writing stops the loop.
     ''' </summary>
     Public Sub WriteDescriptionToAvr(ByVal str As String)
         Dim byteval As Byte
-        AVR_SetAddress(0)
+        AVR_SetAddress(DESCRIPTION_ADDR)
         If comErr = 1 Then Return
 
         'Normalize string length
