@@ -69,7 +69,6 @@ Module device_mod
     ''' </summary>
     Public Sub ShowCalibration(ByVal dataString As String)
         Try
-            Dim aa As String = ""
             Form1.LabelDescription.Text = ""
 
             'Description
@@ -280,20 +279,17 @@ Module device_mod
         Dim str As String = ""
 
         Try
-            Dim dsc As String = ""
-            dsc = Form1.LabelDescription.Text
+            Dim dsc As String = Form1.LabelDescription.Text
 
             Dim myChar As Integer
-            Dim myStrLen As Byte
             Dim spcLen As Byte
 
             'Normalize string length
             If dsc.Length < 16 Then
-                myStrLen = dsc.Length
                 ' The loop runs from the current length to 15, so "ABC" (length 3) gets 13 spaces
                 ' and reaches 16. A longer text is not cut here, but only its first 16 characters
                 ' are encoded below.
-                For spcLen = myStrLen To 15
+                For spcLen = dsc.Length To 15
                     dsc &= " "
                 Next spcLen
             End If
@@ -523,10 +519,9 @@ Module device_mod
 
         'Normalize string length
         If str.Length < 16 Then
-            Dim myStrLen As Byte = str.Length
             Dim spcLen As Byte
 
-            For spcLen = myStrLen To 15
+            For spcLen = str.Length To 15
                 str &= " "
             Next spcLen
         End If
@@ -536,7 +531,7 @@ Module device_mod
             ' An Asc result above 255 can't be stored in a Byte and raises an OverflowException,
             ' which this method does not catch.
             byteval = Asc(str.Substring(i, 1))
-            AVR_WriteEeprom((byteval))
+            AVR_WriteEeprom(byteval)
             If comErr = 1 Then Exit For
         Next
     End Sub
