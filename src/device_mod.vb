@@ -222,9 +222,9 @@ Module device_mod
             Next
 
             ' Map PJ TPS
-            Dim map1Pjtps As ClassDrawIgnMap = Form1.PjTps
+            Dim tpsMapPj As ClassDrawIgnMap = Form1.PjTps
             For cnt = 0 To 3
-                nbox = map1Pjtps.Tps.Item(cnt + 1)
+                nbox = tpsMapPj.Tps.Item(cnt + 1)
                 ' The four PJ TPS points are one byte each, at bytes 526 to 529.
                 nbox.Value = ConvertStrToDec(dataString.Substring((PJ_TPS_ADDR + cnt) * 2, 2))
             Next
@@ -435,10 +435,10 @@ Module device_mod
                 str &= Convert16DecToStr(nbox.Value)
             Next
 
-            'Map1 Tps Pj
-            Dim map1Pjtps As ClassDrawIgnMap = Form1.PjTps
+            'PJ Tps
+            Dim tpsMapPj As ClassDrawIgnMap = Form1.PjTps
             For cnt = 0 To 3
-                numBox = map1Pjtps.Tps.Item(cnt + 1)
+                numBox = tpsMapPj.Tps.Item(cnt + 1)
                 str &= ConvertDecToStr(numBox.Value)
             Next
 
